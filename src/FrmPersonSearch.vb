@@ -108,7 +108,7 @@ Public Class FrmPersonSearch
 
 		Base.GetProjectDirs( ProjectAppDir, ProjectLngDir )
 		' Drops the exe name, leaving the program directory.
-		sAppDir = sAppDir.Substring( 0, sAppDir.LastIndexOf( "\" ) )
+		sAppDir = Path.GetDirectoryName( sAppDir )
 		' The user data folder depends on whether OFB.exe sits beside this program.
 		sUsrDir &= IIf( File.Exists( sAppDir & "\OFB.exe" ), "\OFB", "\GedcomSerPro" )
 		Base.DefineDirs_Lng( sAppDir, sUsrDir, ProjectAppDir, ProjectLngDir, sIniDir, sLngDir, boIniUsrDir, sGedLng, "g" )
@@ -439,9 +439,9 @@ Public Class FrmPersonSearch
 		Dim sTxt As String = ""
 
 		If txtGedDatei.Text.Length = 0 Then 
-			sTxt = lMs(10)																			' ged File not existing
-		ElseIf Not File.Exists( txtGedDatei.Text ) Then 
 			sTxt = lMs(11)																			' ged File not defined
+		ElseIf Not File.Exists( txtGedDatei.Text ) Then 
+			sTxt = lMs(10)																			' ged File not existing
 		End If
 		
 		WriteTss( sTxt )
