@@ -460,13 +460,24 @@ Public Class FrmPersonSearch
 
 		' A help file in the ini folder takes precedence over the one beside the program.
 		If File.Exists( sHlpU ) Then												' hat USR Dir Vorrang
-			System.Diagnostics.Process.Start( sHlpU )
+			OpenPdf( sHlpU )
 		Else
 			If File.Exists( sHlp ) Then
-				System.Diagnostics.Process.Start( sHlp )
+				OpenPdf( sHlp )
 			Else
 				WriteTss( "!" & sHlpU & lMs(32) )
 			End If
+		End If
+
+	End Sub
+
+	Private Sub OpenPdf( sFile As String )
+
+		' Mono hands no document on to a viewer, so on Linux xdg-open gets the file, with "/" paths.
+		If Environment.OSVersion.Platform = PlatformID.Unix Then
+			System.Diagnostics.Process.Start( "xdg-open", Chr(34) & sFile.Replace( "\", "/" ) & Chr(34) )
+		Else
+			System.Diagnostics.Process.Start( sFile )
 		End If
 
 	End Sub
