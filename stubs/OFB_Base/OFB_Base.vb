@@ -195,9 +195,8 @@ Public Class OFB_Base
 	Public Function GetIdNo( sLine As String ) As String
 
 		' "@I12@  [Name] ..." --> "@I12@"
-		Dim i As Integer = sLine.IndexOf( "@", Math.Min( 1, sLine.Length ) )
-
-		Return If( sLine.StartsWith( "@" ) AndAlso i > 0, sLine.Substring( 0, i + 1 ), "" )
+		If Not sLine.StartsWith( "@" ) Then Return ""
+		Return sLine.Substring( 0, sLine.IndexOf( "@", 1 ) + 1 )
 
 	End Function
 
