@@ -151,7 +151,7 @@ Public Class OFB_Base
 
 	Public Function FileOpen4Read( sFile As String, boUtf8 As Boolean ) As StreamReader
 
-		Return New StreamReader( sFile, If( boUtf8, Encoding.UTF8, Encoding.Default ) )
+		Return New StreamReader( sFile, If( boUtf8, Encoding.UTF8, Encoding.GetEncoding( 1252 ) ) )	' sonst ANSI, auch unter Mono
 
 	End Function
 

@@ -27,6 +27,20 @@ Public Class ScanTests
 	End Sub
 
 	<Fact>
+	Public Sub Scan_AnsiFile_UmlautsReadAsWindows1252()
+
+		Dim aAnsi() As String = {"0 HEAD", "1 CHAR ANSI", "0 @A1@ INDI", "1 NAME Hans /Müller/", "1 OCCU Bäcker", "0 TRLR"}
+
+		Using oFrm = StartForm( aAnsi )
+			File.WriteAllLines( sGed, aAnsi, Text.Encoding.GetEncoding( 1252 ) )	' ü = FC, ä = E4
+			oFrm.txtTag1.Text = "OCCU"
+			oFrm.txtSuch1.Text = "bäcker"
+			Assert.Equal( "@A1@  [Hans /Müller/ (-)]  OCCU Bäcker", Scan( oFrm )(1).TrimEnd )
+		End Using
+
+	End Sub
+
+	<Fact>
 	Public Sub Scan_FamRecords_ListsFamilyEvent()
 
 		Using oFrm = StartForm( aGed )
