@@ -40,6 +40,7 @@ Public Class FrmPersonSearch
 	Private sGedTxtEdit As String										' Programm zum Editieren der ged-Datei 
 	Private sLogTxtEdit As String										' Programm zum Editieren der log-Datei 
 	Private boUtf8 As Boolean											' ged ist im Utf8N Format
+	Private boScan As Boolean											' Scan läuft
 	Private sFiLog As String											' Name ged-log-Datei
 	Private ReadOnly sIniFiNa As String = "\PersonSearch.ini"
 	
@@ -148,6 +149,7 @@ Public Class FrmPersonSearch
 			txtGedDatei.Text.ToLower.EndsWith( ".ged" ) Then								' ok, prozessiere Ged
 			GedFileInit()
 		Else
+			GedFileInit()																	' Log-Name für spätere Starts
 			cmdStart.Enabled = False														' Start disabled
 		End If
 
@@ -392,9 +394,9 @@ Public Class FrmPersonSearch
 
 	Private Sub GedFileInit()															
 
-		' The whole path is lower-cased and every ".ged" in it replaced, e.g. "C:\Data\Tree.GED"
+		' The whole path is lower-cased and the file's extension replaced, e.g. "C:\Data\Tree.GED"
 		' becomes "c:\data\tree_ps.log".
-		sFiLog = txtGedDatei.Text.ToLower.Replace( ".ged", "_ps.log" )
+		sFiLog = Path.ChangeExtension( txtGedDatei.Text, Nothing ).ToLower & "_ps.log"
 		cmdStart.Enabled = True
 
 	End Sub
@@ -498,6 +500,7 @@ Public Class FrmPersonSearch
 
 	Private Sub CmdStart_Click( sender As Object, e As EventArgs ) Handles cmdStart.Click
 
+		If boScan Then Exit Sub																' kein 2. Start während des Scans
 		WriteTss( "" )
 		' The format must be fetched first, because ReadHeaderData may set boUtf8 to True
 		' afterwards for an ANSEL header. ReadHeaderData returns True on error.
@@ -508,7 +511,11 @@ Public Class FrmPersonSearch
 				' PrepTagScan fills sTagSrch, bStrt/bEnd, sPlaceSrch and sDateSrch, which the scan
 				' reads, so it must run before TagScan.
 				PrepTagScan()							   									' nur bei einer Quelle 
+				boScan = True
+				cmdStart.Enabled = False													' DoEvents im Scan
 				TagScan()							   										' call Scan
+				cmdStart.Enabled = True
+				boScan = False
 				' oFiLog was opened in TagScan and is still open here.
 				oFiLog.WriteLine( Now & lMs(22) )
 				oFiLog.Close()																' Log schließen
@@ -859,11 +866,10 @@ Public Class FrmPersonSearch
 			
 				Base.SplitTagMerkmal( sTag, sMerk, aBuff(iB), True )	' Bei Multi line merge text of tag, use only.
 				
-				' Compared without upper-casing, and a row with an empty TYPE pattern never
-				' matches here.
+				' Compared without upper-casing; an empty TYPE pattern accepts any TYPE value.
 				If sTag = sTagSrch(idx, 2) AndAlso						' Suchtag gefunden
-					sTagSrch(idx, 3).Length > 0 AndAlso					' na suchtext erwartet
-					 sMerk.ToLower Like sTagSrch(idx, 3) Then			' Vergl suchtext + Data ignor case
+					( sTagSrch(idx, 3).Length = 0 OrElse				' kein suchtext: jeder TYPE
+					 sMerk.ToLower Like sTagSrch(idx, 3) ) Then			' Vergl suchtext + Data ignor case
 	
 					iTxt1 = iB												' save idx für output into array
 					' Only DATE and PLAC lines after the matched TYPE line are seen.

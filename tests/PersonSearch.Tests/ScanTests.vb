@@ -66,6 +66,24 @@ Public Class ScanTests
 	End Sub
 
 	<Fact>
+	Public Sub Scan_StartAgainDuringScan_SecondStartIgnored()
+
+		Dim aBig() As String = {"0 HEAD", "1 CHAR UTF-8"}.Concat( Enumerable.Range( 1, 60 ).SelectMany( Function( i ) {"0 @I" & i & "@ INDI", "1 OCCU Bauer"} ) ).Concat( {"0 TRLR"} ).ToArray
+
+		Using oFrm = StartForm( aBig )
+			oFrm.txtTag1.Text = "OCCU"
+			' Runs at the scan's first DoEvents: an edit enables Start again, then a second click.
+			oFrm.BeginInvoke( Sub()
+								oFrm.txtSuch1.Text = "bauer"
+								oFrm.cmdStart.PerformClick()
+							End Sub )
+			Assert.Equal( 62, Scan( oFrm ).Length )							' Kopf, 60 Funde, Summe
+			Assert.True( oFrm.cmdStart.Enabled )
+		End Using
+
+	End Sub
+
+	<Fact>
 	Public Sub Scan_Places_PatternsAndFirstCommaOption()
 
 		Using oFrm = StartForm( aGed )
@@ -167,6 +185,23 @@ Public Class ScanTests
 			Dim aLog() As String = File.ReadAllLines( sGed.Replace( ".ged", "_ps.log" ) )
 			Assert.Equal( 2, aLog.Count( Function( s ) s = "@F1@  MARR  D: 1920  P: Herrenberg" ) )
 			Assert.Equal( 2, aLog.Count( Function( s ) s.EndsWith( " Analysis completed" ) ) )
+		End Using
+
+	End Sub
+
+	<Fact>
+	Public Sub Scan_StoredFileWithoutGedExtension_LogBesideIt()
+
+		NewDir( Nothing )
+		Dim sTxt As String = Path.Combine( sDir, "test.txt" )
+		File.WriteAllLines( sTxt, aGed )
+		WriteUsrFile( "PersonSearch.ini", "//¤" & sTxt & "¤01¤MARR¤¤¤¤¤110¤0¤" )
+		Using oFrm = ShowForm()
+			Assert.False( oFrm.cmdStart.Enabled )
+			oFrm.txtSuch1.Text = "*"											' eine Änderung gibt Start frei
+			Assert.Equal( "@F1@  MARR  D: 1920  P: Herrenberg", Scan( oFrm )(1) )
+			Assert.Equal( aGed, File.ReadAllLines( sTxt ) )
+			Assert.Contains( "@F1@  MARR  D: 1920  P: Herrenberg", File.ReadAllLines( Path.Combine( sDir, "test_ps.log" ) ) )
 		End Using
 
 	End Sub
