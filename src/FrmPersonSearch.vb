@@ -143,7 +143,7 @@ Public Class FrmPersonSearch
 		' Defaults first, so values from the ini line then overwrite them.
 		InitFormData()																		' Initialisiere Variablen
 		cmdGedLade.Focus()
-		TransIniData( Base.Get1LineIniFile( sIniFile, sAppdir & sIniFiNa, False ) )				' Hole ini Data
+		TransIniData( Base.Get1LineIniFile( sIniFile, sAppDir & sIniFiNa, False ) )				' Hole ini Data
 		' Start is only enabled for an existing file ending in ".ged".
 		If	File.Exists( txtGedDatei.Text ) AndAlso
 			txtGedDatei.Text.ToLower.EndsWith( ".ged" ) Then								' ok, prozessiere Ged
@@ -648,7 +648,7 @@ Public Class FrmPersonSearch
 
 		Dim i As Integer												' Loop Idx in header
 		Dim sLin As String												' Gelesene Line
-		Dim iunt As Integer												' Idx Unterstring
+		Dim iUnt As Integer												' Idx Unterstring
 
 		' Counters and record lists are reset so a repeated Start begins clean. aRecDat and aRecId
 		' back the list clicks, so after a new scan only its records can be shown.
@@ -707,11 +707,11 @@ Public Class FrmPersonSearch
 					' ID from the record's first line: "0 @I12@ INDI" has "@ " at index 6, so
 					' Substring(2, 5) gives "@I12@". Lines without "@ " past index 1, such as "0
 					' TRLR", give an empty xRef.
-					Iunt = aBuff(0).ToString.IndexOf("@ ")
-					If Iunt < 2 Then
+					iUnt = aBuff(0).ToString.IndexOf("@ ")
+					If iUnt < 2 Then
 						xRef = ""
 					Else
-						xRef = aBuff(0).ToString.Substring( 2, Iunt - 1 )
+						xRef = aBuff(0).ToString.Substring( 2, iUnt - 1 )
 					End If
 					Select Case cRtyp							' letzter Satz ?
 						Case "T"
@@ -1133,13 +1133,13 @@ Public Class FrmPersonSearch
 	''' </summary>
 	Public Sub ListRecord( sLin As String )
 
-		Dim sID As String = ""
+		Dim sId As String = ""
 		Dim Idx As Integer
 
 		If sLin.StartsWith( "@" ) Then
-	  		sID = Base.GetIdNo( sLin )									' extrahiere ID
+	  		sId = Base.GetIdNo( sLin )									' extrahiere ID
 			If sId <> "" Then
-				Idx = aRecId.IndexOf( sID )
+				Idx = aRecId.IndexOf( sId )
 				If Idx > -1 Then
 					Dim oFrmRec As FrmShowRec = New FrmShowRec()		' create new form
 					' Monospaced like lstSrch, so the record lines keep their alignment.
@@ -1197,7 +1197,7 @@ Public Class FrmPersonSearch
 					boUtf8 = True										' UTF-8 wie ANSEL behandeln
 				End If
 			End If
-		End if
+		End If
 
 		ReadHeaderData = boErr
 	
@@ -1418,9 +1418,9 @@ Public Class FrmPersonSearch
 			lblOrt.Text = "Ort:"
 			lblDat.Text = "Datum:"
 			lblTags.Text = "Auswahl von INDI oder FAM Datensatz, Eingabe von " & Chr( &H22 ) & "Stufe-1 Tagname" & Chr( &H22 ) & " und ggf " & Chr( &H22 ) & "Suchtext" & Chr( &H22 ) & ". " & _
-										"Ist das Ereignis über" & vbCrLf & "EVEN.TYPE oder FACT.TYPE gespeichert, den TYPE Text als " & chr( &H22 ) & "Suchtext" & chr( &H22 ) & " angeben, ggf. auch den EVEN/FACT Text." & vbCrLf & _
+										"Ist das Ereignis über" & vbCrLf & "EVEN.TYPE oder FACT.TYPE gespeichert, den TYPE Text als " & Chr( &H22 ) & "Suchtext" & Chr( &H22 ) & " angeben, ggf. auch den EVEN/FACT Text." & vbCrLf & _
 										"Ortsangaben werden über PLAC gesucht. " & _
-										"Mehrere Orte durch Semikolon " & chr( &H22 ) & ";" & chr( &H22 ) & " trennen." & vbCrLf & "Obige Suchtexte dürfen die " & _
+										"Mehrere Orte durch Semikolon " & Chr( &H22 ) & ";" & Chr( &H22 ) & " trennen." & vbCrLf & "Obige Suchtexte dürfen die " & _
 										"Jokerzeichen * # ? enthalten. Es kann aber nicht nach diesen " & _
 										"Zeichen gesucht werden." & vbCrLf & "Datum in der Form " & Chr( &H22 ) & "JJJJ.MM.TT" & Chr( &H22 ) & " oder für Bereiche " & Chr( &H22 ) & "JJJJ.MM.TT-JJJJ.MM.TT" & Chr( &H22 ) & " oder nur die Jahreszahlen eingeben."
 			grpOption.Text = "Optionen"
