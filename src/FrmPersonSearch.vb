@@ -231,7 +231,7 @@ Public Class FrmPersonSearch
 		' search text, 5 TYPE text, 6 place, 7 date, 8 the three option flags (birth/death, PLAC,
 		' stop), 9 year range, 10 EVEN/FACT text. Of field 2 only the first character is read
 		' back.
-		oFiW.WriteLine( lMs(5) & "1.2.1" & "¤" & txtGedDatei.Text & "¤" &
+		oFiW.WriteLine( lMs(5) & PgmVers & "¤" & txtGedDatei.Text & "¤" &
 										 IIf( rdbIndi.Checked, "1", "0" ) & IIf( rdbFam.Checked, "1", "0" ) & "¤" & txtTag1.Text & "¤" & txtSuch1.Text & "¤" & txtSuch2.Text & "¤" & txtPlac.Text & "¤" & txtDate.Text & "¤" &
 										 IIf( chkBirDea.Checked, "1", "0" ) & IIf( chkPlac1.Checked, "1", "0" ) & IIf( chkStop1.Checked, "1", "0" ) & "¤" & nudDateRange.Value & "¤" & txtSuch2EF.Text )
 		oFiW.Close()
@@ -1483,7 +1483,7 @@ Public Class FrmPersonSearch
 			lMs(4) = "!Fehler in Definitionen - Korrigiere rote Felder"	' Meldung Start nicht möglich
 	' Ini Datei Msg
 			lMs(5) = "// ini-Datei von PersonSearch, Version "
-			lMs(6) = "Fehlernachricht in Modul [ %1 ] bei " & Chr(34) & "%2" & Chr(34) & ": " + CHR(13) + CHR(10)
+			lMs(6) = "Fehlernachricht in Modul [ %1 ] bei " & Chr(34) & "%2" & Chr(34) & ": " & vbCrLf
 			lMs(7) = vbCrLf & "Datei konnte nicht gespeichert werden." ' Falls ini save defect
 			lMs(8) = "Info über Ausnahmefehler / Datei Fehler"			' Zeige log file Msgs
 	' Text Start Analyse
@@ -1616,7 +1616,7 @@ Public Class FrmPersonSearch
 			lMs(4) = "!Error in definitions - Correct the red fields"	' Meldung Start nicht möglich
 	' Ini Datei Msg
 			lMs(5) = "// ini-file of PersonSearch, Version "
-			lMs(6) = "Error message in module [ %1 ] for " & Chr(34) & "%2" & Chr(34) & ": " & CHR(13) & CHR(10)
+			lMs(6) = "Error message in module [ %1 ] for " & Chr(34) & "%2" & Chr(34) & ": " & vbCrLf
 			lMs(7) = vbCrLf & "File couldn't be stored."				' Falls ini save defect
 			lMs(8) = "Info about exception error / File error"			' Zeige log file Msgs
 			' Text Start Analyse
