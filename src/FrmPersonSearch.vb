@@ -82,7 +82,7 @@ Public Class FrmPersonSearch
 	''' <summary>
 	''' Holds "H", "I", "F", "T" or "X", as set in ReadGedData and FindRtyp.
 	''' </summary>
-	Private cRtyp As Char												' Satztyp (K,C,G)
+	Private cRtyp As Char												' Satztyp (H,I,F,T,X)
 	Private sFrst As String												' Record Frst Line
 	Private xRef As String												' Aktuelle ID des Satzes
 	Private sGedFile As String											' Name ged-File
@@ -133,7 +133,6 @@ Public Class FrmPersonSearch
 					End
 
 		End Select
-		'----- new	-----
 		Base.GetBaseSetting( sIniDir, sAppDir, sGedTxtEdit, sLogTxtEdit, sBaseDir, 0 )		' Fetch Base setup data	
 
 		lblVersion.Text = "Version: " & PgmVers												' Programm Vers. nummer
@@ -1163,7 +1162,7 @@ Public Class FrmPersonSearch
 		' Returns True on error (first line not "0 HEAD", or unsupported character set) and
 		' reports it in the status bar. It may also set boUtf8.
 		Dim sLin As String
-		Dim sWerk As String = ""
+		Dim sCharSet As String = ""
 		Dim boErr As Boolean = False
 		Dim sVal As String = ""
 		Dim iCtl As Byte = 9
@@ -1183,12 +1182,12 @@ Public Class FrmPersonSearch
 			sr.Close()
 		Else
 			sr.Close()
-			Base.GetHeadData( txtGedDatei.Text, iCtl, sWerk, sVal )		' Zeichensatz ist &1 --> Version OK
+			Base.GetHeadData( txtGedDatei.Text, iCtl, sCharSet, sVal )		' Zeichensatz ist &1 --> Version OK
 			If iCtl = 3 Then	iCtl = 1								' Windows als ANSI betrachten
 			' iCtl keeps its preset 9 unless GetHeadData changes it; 9 stops the run with the
 			' character-set message.
 			If iCtl = 9 Then
-				WriteTss( Base.InsDat( lMs(19), sWerk, "", "", "" ) )	' character set is %1
+				WriteTss( Base.InsDat( lMs(19), sCharSet, "", "", "" ) )	' character set is %1
 				boErr = True
 				Me.Refresh
 			Else
